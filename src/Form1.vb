@@ -4,16 +4,16 @@ Imports System.Drawing.Text
 Public Class Form1
 
     ''' <summary>
-    ''' Common dialogs such as ColorDialog need a single-threaded apartment, so this is set before
-    ''' Application.Run creates the form.
+    ''' Common dialogs such as ColorDialog need a single-threaded apartment, so Main is marked
+    ''' STAThread before Application.Run creates the form.
     ''' </summary>
+    <STAThread()>
     Public Shared Sub Main()
-        System.Threading.Thread.CurrentThread.ApartmentState = Threading.ApartmentState.STA
         System.Windows.Forms.Application.Run(New Form1)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, _
-                ByVal e As System.EventArgs)
+                ByVal e As System.EventArgs) Handles Button1.Click
 
         ' ShowDialog blocks until the picker closes; Cancel leaves the background colour
         ' unchanged.
@@ -33,7 +33,7 @@ Public Class Form1
     End Sub
 
     
-    Private Sub Button1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Button1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Button1.Paint
         Dim g As Graphics = e.Graphics
         ' The ellipse is inset 3 pixels on each side so the 2-pixel pen stays inside the button,
         ' e.g. 56x32 clip gives 50x26 at (3,3).
@@ -82,7 +82,7 @@ Public Class Form1
         Dim lineBrush As HatchBrush = New HatchBrush(HatchStyle.Cross, Color.Red, Color.Transparent)
 
         'create a textured brush with an input bitmap image
-        Dim MyImage As Bitmap = New Bitmap("C:\WINNT\Soap Bubbles.bmp")
+        Dim MyImage As Bitmap = New Bitmap(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Soap Bubbles.bmp"))
         Dim sameBrush As TextureBrush = New TextureBrush(MyImage)
 
         '**********************************************************************************************
@@ -130,15 +130,15 @@ Public Class Form1
         'Get the data stream that represents the region
         Dim TestData As RegionData = region1.GetRegionData()
 
-        'instantiate the string s
-        Dim s As String = System.Text.Encoding.ASCII.GetString(TestData.Data)
-
-        'Instantiate the region
-        Dim region2 As Region = New Region()
+        'instantiate the string s; ISO-8859-1 keeps every byte, where ASCII turns those above 127 into "?"
+        Dim s As String = System.Text.Encoding.GetEncoding(28591).GetString(TestData.Data)
 
         'assign the bytes of s to the region data
 
-        region2.GetRegionData.Data = System.Text.Encoding.ASCII.GetBytes(s)
+        TestData.Data = System.Text.Encoding.GetEncoding(28591).GetBytes(s)
+
+        'Instantiate the region
+        Dim region2 As Region = New Region(TestData)
 
         ' Translate moves the region itself 50 pixels right and down.
         region2.Translate(50, 50)
@@ -148,7 +148,7 @@ Public Class Form1
     End Sub
 
  
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Repaints the whole client area, not just the newly exposed strip.
         Me.Invalidate()
 
