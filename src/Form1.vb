@@ -36,13 +36,15 @@ Public Class Form1
     Private Sub Button1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Button1.Paint
         Dim g As Graphics = e.Graphics
         ' The ellipse is inset 3 pixels on each side so the 2-pixel pen stays inside the button,
-        ' e.g. 56x32 clip gives 50x26 at (3,3).
-        Dim width As Integer = g.ClipBounds.Width
-        Dim height As Integer = g.ClipBounds.Height
+        ' e.g. a 56x32 button gives 50x26 at (3,3), whatever part of it is repainted.
+        Dim width As Integer = Button1.ClientSize.Width
+        Dim height As Integer = Button1.ClientSize.Height
 
         ' Draw an ellipse in a thin, blue pen.
         g.SmoothingMode = SmoothingMode.HighQuality
-        g.DrawEllipse(New Pen(Color.Blue, 2), 3, 3, width - 6, height - 6)
+        Using bluePen As New Pen(Color.Blue, 2)
+            g.DrawEllipse(bluePen, 3, 3, width - 6, height - 6)
+        End Using
     End Sub
 
     'Focus on drawing on the painting area using Custom GDI+ Drawings
@@ -93,13 +95,19 @@ Public Class Form1
         g.DrawImage(MyImage, New Point() {New Point(0, 0), New Point(60, 0), New Point(80, 80)})
 
         'Create a textured pen and use it to draw a closed curve
-        g.DrawClosedCurve(New Pen(New TextureBrush(MyImage), 20), New Point() {New Point(100, 200), New Point(150, 270), New Point(200, 180), New Point(250, 300)})
+        Using curveBrush As New TextureBrush(MyImage), curvePen As New Pen(curveBrush, 20)
+            g.DrawClosedCurve(curvePen, New Point() {New Point(100, 200), New Point(150, 270), New Point(200, 180), New Point(250, 300)})
+        End Using
 
         'You can make use of transparency in brushes and pens to achieve translucent drawing images on a given object or background.
-        g.DrawPolygon(New Pen(Color.FromArgb(150, Color.LightCyan), 6), New Point() {New Point(200, 50), New Point(150, 70), New Point(200, 90), New Point(260, 80), New Point(250, 60)})
+        Using polygonPen As New Pen(Color.FromArgb(150, Color.LightCyan), 6)
+            g.DrawPolygon(polygonPen, New Point() {New Point(200, 50), New Point(150, 70), New Point(200, 90), New Point(260, 80), New Point(250, 60)})
+        End Using
 
         ' The texture brush fills the glyphs with the bitmap instead of a solid colour.
-        g.DrawString("This is a test", New Font("Arial", 24, FontStyle.Italic, GraphicsUnit.Point), sameBrush, 200, 200)
+        Using textFont As New Font("Arial", 24, FontStyle.Italic, GraphicsUnit.Point)
+            g.DrawString("This is a test", textFont, sameBrush, 200, 200)
+        End Using
 
         '**********************************************************************************************
 
@@ -145,6 +153,16 @@ Public Class Form1
 
         'Fill the region by using the LinearGradientBrush object b in the graphics object g
         g.FillRegion(b, region2)
+
+        ' Dispose what this paint made, so GDI+ handles don't pile up and the bitmap's file is released.
+        region2.Dispose()
+        region1.Dispose()
+        myPath.Dispose()
+        sameBrush.Dispose()
+        MyImage.Dispose()
+        lineBrush.Dispose()
+        b.Dispose()
+        p1.Dispose()
     End Sub
 
  
