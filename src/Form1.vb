@@ -53,8 +53,8 @@ Public Class Form1
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         Dim g As Graphics = e.Graphics
-        Dim cliptop As Integer = g.VisibleClipBounds.Left
-        Dim clipLeft As Integer = g.VisibleClipBounds.Top
+        Dim clipLeft As Integer = g.VisibleClipBounds.Left
+        Dim clipTop As Integer = g.VisibleClipBounds.Top
         Dim clipwidth As Integer = g.VisibleClipBounds.Width
         Dim clipHeight As Integer = g.VisibleClipBounds.Height
         ' The clip bounds are read above, before ResetClip removes the Graphics clip.
