@@ -4,8 +4,8 @@ Imports System.Drawing.Text
 Public Class Form1
 
     ''' <summary>
-    ''' Common dialogs such as ColorDialog need a single-threaded apartment, so Main is marked
-    ''' STAThread before Application.Run creates the form.
+    ''' Common dialogs such as ColorDialog need a single-threaded apartment, so this is set before
+    ''' Application.Run creates the form.
     ''' </summary>
     <STAThread()>
     Public Shared Sub Main()
